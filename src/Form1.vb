@@ -63,6 +63,7 @@ Public Class Form1
     ''' </summary>
     Public Sub PictureBox_Click(sender As Object, e As MouseEventArgs)
         'change pixel status if user clicks with left mouse
+        If e.Button <> MouseButtons.Left Then Exit Sub
         'get reference to specific picture box object clicked on
         Dim pic As PictureBox = sender
 
@@ -137,9 +138,6 @@ Public Class Form1
 
         'draw the appropriate state for the item if highlighted
         e.DrawFocusRectangle()
-
-        'despose of graphics object
-        g.Dispose()
     End Sub
 
     Private Sub btnCopy_Click(sender As Object, e As EventArgs) Handles btnCopy.Click
@@ -710,6 +708,7 @@ Public Class Form1
             frames.Add(newFrame)
             ' Only one frame remains, so current goes back to 0 before the list is rebuilt.
             current = 0
+            frames(0).UpdatePicBoxArrayFromFrame(picPixel)
             UpdateList()
             lstFrames.SelectedIndex = 0
         End If
