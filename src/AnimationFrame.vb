@@ -87,12 +87,15 @@ Public Class AnimationFrame
                 gfx.DrawRectangle(Pens.DarkGray, i * 5, j * 5, 5, 5)
             Next
         Next
+        gfx.Dispose()
 
         Return bmp
     End Function
 
     Public Function FrameToBitmapLarge() As Bitmap
-        Dim bmp As New Bitmap(400, 400)
+        ' As in FrameToBitmap, the last border line is drawn at 400, so the image needs 401 pixels
+        ' per side.
+        Dim bmp As New Bitmap(400 + 1, 400 + 1)
         Dim gfx As Graphics = Graphics.FromImage(bmp)
 
         For j As Integer = 0 To 4
@@ -103,6 +106,7 @@ Public Class AnimationFrame
                 gfx.DrawRectangle(Pens.DarkGray, i * 80, j * 80, 80, 80)
             Next
         Next
+        gfx.Dispose()
 
         Return bmp
     End Function

@@ -129,11 +129,14 @@ Public Class Form1
         'if drawing a valid item then update it
         If e.Index >= 0 Then
             'draw the frame thumbnail animation
-            g.DrawImage(frames(e.Index).FrameToBitmap, e.Bounds.X, e.Bounds.Y)
+            Dim thumb As Bitmap = frames(e.Index).FrameToBitmap
+            g.DrawImage(thumb, e.Bounds.X, e.Bounds.Y)
+            thumb.Dispose()
 
             'draw text label
-            g.DrawString("Frame " & Trim(Str(e.Index)), New Font("Courier New", 16, FontStyle.Bold, GraphicsUnit.Pixel),
-                         Brushes.Black, e.Bounds.X + 50, e.Bounds.Y + 2)
+            Dim labelFont As New Font("Courier New", 16, FontStyle.Bold, GraphicsUnit.Pixel)
+            g.DrawString("Frame " & Trim(Str(e.Index)), labelFont, Brushes.Black, e.Bounds.X + 50, e.Bounds.Y + 2)
+            labelFont.Dispose()
         End If
 
         'draw the appropriate state for the item if highlighted
@@ -625,6 +628,7 @@ Public Class Form1
         codePreview = New PreviewCode
         codePreview.txtCodeOut.Text = CodeOut
         codePreview.ShowDialog()
+        codePreview.Dispose()
 
     End Sub
 
@@ -635,6 +639,7 @@ Public Class Form1
         'display preview animation page
         Dim anim As New PreviewAnimation
         anim.ShowDialog()
+        anim.Dispose()
     End Sub
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
@@ -678,11 +683,12 @@ Public Class Form1
             For i As Integer = 0 To lines.Length - 1
                 'add another animation frame
                 Dim newFrame As New AnimationFrame()
-                ' Every line becomes a frame, blank lines included. The file must hold at least
-                ' one line for frames(0) below.
+                ' Every line becomes a frame, blank lines included.
                 newFrame.UpdateFrameFromCSVString(lines(i))
                 frames.Add(newFrame)
             Next
+            'an empty file gives one blank frame, so frames(0) below exists
+            If frames.Count = 0 Then frames.Add(New AnimationFrame)
 
             'start again at the first frame
             current = 0

@@ -25,6 +25,8 @@ Public Class PreviewAnimation
                 sf.Alignment = StringAlignment.Center
                 sf.LineAlignment = StringAlignment.Center
                 .DrawString("CLICK TO PLAY THE ANIMATION", f, Brushes.Black, New Rectangle(0, 100, 400, 200), sf)
+                f.Dispose()
+                sf.Dispose()
             End With
         End If
     End Sub
@@ -34,7 +36,9 @@ Public Class PreviewAnimation
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        Dim shown As Image = Me.picPreview.Image
         Me.picPreview.Image = Form1.frames(curr).FrameToBitmapLarge()
+        If shown IsNot Nothing Then shown.Dispose()
         curr += 1
         ' Wrap after the last frame so the preview loops, e.g. with 3 frames it shows 0, 1, 2, 0,
         ' 1.

@@ -240,6 +240,7 @@ Public Class Form1Tests
         For Each closeWith In {"OK", "Cancel"}
             Dim preview As PreviewAnimation = Nothing
             Dim seen As New HashSet(Of Integer)
+            Dim width = 0, stopped = False
             WhenShown(Sub(d)
                           preview = d
                           MouseClick(preview.picPreview)
@@ -248,14 +249,15 @@ Public Class Form1Tests
                               Application.DoEvents()
                               If preview.picPreview.Image IsNot Nothing Then seen.Add(CType(preview.picPreview.Image, Bitmap).GetPixel(120, 40).ToArgb())
                           Loop
+                          width = preview.picPreview.Image.Width
                           Press(preview.TableLayoutPanel1, closeWith)
+                          stopped = Not preview.Timer1.Enabled AndAlso Not preview.Visible
                       End Sub)
             f.btnPreview.PerformClick()
             Assert.Equal(50, preview.Timer1.Interval)
-            Assert.Equal(400, preview.picPreview.Image.Width)
+            Assert.Equal(401, width)
             Assert.Equal(2, seen.Count)
-            Assert.False(preview.Timer1.Enabled)
-            Assert.False(preview.Visible)
+            Assert.True(stopped)
         Next
     End Sub
 
@@ -286,6 +288,13 @@ Public Class Form1Tests
         Assert.Equal(Csv(Lit), Grid())
         Assert.Equal({"Frame 0", "Frame 1"}, f.lstFrames.Items.Cast(Of String)())
         Assert.Equal(0, f.lstFrames.SelectedIndex)
+        File.WriteAllText(path, "")
+        WhenShown(Sub(d) Press(d, "Open", path))
+        f.btnLoad.PerformClick()
+        File.Delete(path)
+        Assert.Equal({Csv(Blank)}, FrameCsvs())
+        Assert.Equal(Csv(Blank), Grid())
+        Assert.Equal({"Frame 0"}, f.lstFrames.Items.Cast(Of String)())
     End Sub
 
     <Fact>
