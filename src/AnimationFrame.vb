@@ -12,7 +12,7 @@ Public Class AnimationFrame
     ''' <summary>
     ''' Both indexes must be 0 to 4. x picks the column and y the row.
     ''' </summary>
-    Default Public Property GetPixel(x As Integer, y As Integer) As Boolean
+    Default Public Property Pixel(x As Integer, y As Integer) As Boolean
         Get
             Return m_Frame(x, y)
         End Get
@@ -61,7 +61,7 @@ Public Class AnimationFrame
             For i As Integer = 0 To 4
                 ' A field counts as on only when it truncates to 9. The string needs at least 25
                 ' fields, and any beyond the 25th are ignored.
-                If Int(CObj(s(cnt))) = 9 Then
+                If Int(s(cnt)) = 9 Then
                     m_Frame(i, j) = True
                 Else
                     m_Frame(i, j) = False
@@ -76,7 +76,7 @@ Public Class AnimationFrame
     Public Function FrameToBitmap() As Bitmap
         ' Five 5-pixel cells span 0 to 25, and the last border line is drawn at x = 25 and y = 25,
         ' so the image needs 26 pixels per side.
-        Dim bmp As New Bitmap(20 + 1 + 5, 20 + 1 + 5)
+        Dim bmp As New Bitmap(25 + 1, 25 + 1)
         Dim gfx As Graphics = Graphics.FromImage(bmp)
 
         For j As Integer = 0 To 4
