@@ -291,8 +291,7 @@ Public Class Form1
 
         'swap with the animation frame above
         Dim swap As AnimationFrame
-        Dim AnimationFrames(frames.Count - 1) As AnimationFrame
-        AnimationFrames = frames.ToArray
+        Dim AnimationFrames As AnimationFrame() = frames.ToArray
         With lstFrames
             ' current is set to the moved frame's new index before UpdateList. The reselect there
             ' then saves the grid, which still shows that frame, into the right slot.
@@ -323,8 +322,7 @@ Public Class Form1
 
         'swap with the animation frame below
         Dim swap As AnimationFrame
-        Dim AnimationFrames(frames.Count - 1) As AnimationFrame
-        AnimationFrames = frames.ToArray
+        Dim AnimationFrames As AnimationFrame() = frames.ToArray
         With lstFrames
             ' current is set to the moved frame's new index before UpdateList, as in
             ' btnMoveUp_Click.
